@@ -58,12 +58,12 @@ Public Class BasicComboBox
         SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.DoubleBuffer Or ControlStyles.SupportsTransparentBackColor, True)
 
         DrawMode = DrawMode.OwnerDrawFixed
-        BackColor = Color.Transparent
-        ForeColor = Color.Silver
-        Font = New Font("Arial", 9, FontStyle.Bold)
         ' With DropDownList the text cannot be edited, so Text is the selected item's text as
         ' painted in OnPaint.
         DropDownStyle = ComboBoxStyle.DropDownList
+        BackColor = Color.Transparent
+        ForeColor = Color.Silver
+        Font = New Font("Arial", 9, FontStyle.Bold)
 
         DoubleBuffered = True
 

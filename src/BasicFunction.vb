@@ -4,7 +4,7 @@ Imports ScreenRecorderLib
 Module BasicFunction
     Private Declare Function SHGetKnownFolderPath Lib "shell32.dll" Alias "SHGetKnownFolderPath" (<MarshalAs(UnmanagedType.LPStruct)> ByVal rfid As Guid, ByVal dwFlags As UInteger, ByVal hToken As IntPtr, ByRef pszPath As IntPtr) As Integer
     Public Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Keys) As Short
-    Public VK_LBUTTON As Keys
+    Public VK_LBUTTON As Keys = Keys.LButton
     Public IdClick As Int32
     Public DrawColor As Color
     Public IsFullScreen As Boolean
@@ -31,9 +31,9 @@ Module BasicFunction
     Public oldRect As Rectangle
     Public dragHandle As Integer
     Public dragPoint As Point
-    Public WithEvents TimerRec As BasicTimer
-    Public WithEvents BtnStopRecording As StopButton
-    Public WithEvents btnpause As PauseButton
+    Public WithEvents TimerRec As New BasicTimer With {.Size = New Size(100, 28)}
+    Public WithEvents BtnStopRecording As New StopButton With {.Size = New Size(28, 28)}
+    Public WithEvents btnpause As New PauseButton With {.Size = New Size(28, 28)}
 
     'hide cursor 
     Public Declare Function SetSystemCursor Lib "user32" (ByVal hCursor As IntPtr,
@@ -44,13 +44,13 @@ ByVal id As Int32) As Boolean
     ' Basic Configuraton
 
     ' Picture_Parameters
-    Public BasicVideo As String
-    Public Basicimagefolder As String
-    Public ScreenRecorderLibFile As String
+    Public BasicVideo As String = GetvideoFolder()
+    Public Basicimagefolder As String = IO.Path.Combine(IO.Path.GetDirectoryName(Application.ExecutablePath), "Watermark")
+    Public ScreenRecorderLibFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(Application.ExecutablePath), "ScreenRecorderLib.dll")
 
     ' Video_Parameters
-    Public ClickSound As String
-    Public DoubleClickSound As String
+    Public ClickSound As String = IO.Path.Combine(IO.Path.GetDirectoryName(Application.ExecutablePath), "click.wav")
+    Public DoubleClickSound As String = IO.Path.Combine(IO.Path.GetDirectoryName(Application.ExecutablePath), "doubleclick.wav")
     'cursor  
     Public CursorPath As String
     Public CustomCursor As Boolean

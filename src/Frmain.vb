@@ -72,6 +72,29 @@ Public Class Frmain
     Private Sub ComBoArea_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComBoArea.SelectedIndexChanged
         SelectArea()
     End Sub
+    Private CustomArea As Rectangle, LastArea As Integer = -1
+    ''' <summary>
+    ''' Sets the capture area for the chosen item, then shows the overlay, whose paint shows the size.
+    ''' </summary>
+    Private Sub SelectArea()
+        If LastArea = 1 Then CustomArea = areaRect
+        LastArea = ComBoArea.SelectedIndex
+        Select Case ComBoArea.SelectedIndex
+            Case 0
+                IsFullScreen = True
+                areaRect = My.Computer.Screen.Bounds
+            Case 1
+                IsFullScreen = False
+                If CustomArea.IsEmpty Then CustomArea = New Rectangle(My.Computer.Screen.Bounds.Width \ 2 - 320, My.Computer.Screen.Bounds.Height \ 2 - 240, 640, 480)
+                areaRect = CustomArea
+            Case 2
+                IsFullScreen = False
+                Dim active As Rectangle = GetActiveRectangle()
+                If Not active.IsEmpty Then areaRect = active
+        End Select
+        My.Forms.FrArea.Show()
+        My.Forms.FrArea.Refresh()
+    End Sub
     Private Sub BtnSelectCursor_Click(sender As Object, e As EventArgs) Handles BtnSelectCursor.Click
         Dim FileC As New OpenFileDialog With {.Filter = "Cursor |*.cur"}
         If FileC.ShowDialog = Windows.Forms.DialogResult.OK Then
