@@ -3,7 +3,7 @@
 set -e
 cd "$(dirname "$0")"
 need=""
-for p in mono-complete xvfb ffmpeg xdotool libx11-dev libxres-dev gcc make; do
+for p in mono-complete xvfb ffmpeg xdotool x11-utils libx11-dev libxres-dev gcc make; do
   dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then

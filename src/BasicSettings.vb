@@ -232,7 +232,7 @@ Module BasicSettings
             If MessageBox.Show("There are new version available : " + VersionList(0) + vbNewLine + "File Size : " + VersionList(1) + vbNewLine + "Release date : " + VersionList(2) + vbNewLine + VersionList(4), "Update", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
                 Dim DownloadLink As Uri = Nothing
                 If Uri.TryCreate(VersionList(3), UriKind.Absolute, DownloadLink) AndAlso (DownloadLink.Scheme = Uri.UriSchemeHttp OrElse DownloadLink.Scheme = Uri.UriSchemeHttps) Then
-                    Process.Start(DownloadLink.AbsoluteUri)
+                    Process.Start("xdg-open", """" & DownloadLink.AbsoluteUri & """")
                 End If
             End If
         End If

@@ -256,7 +256,7 @@ nextName:
                     Frmain.WindowState = FormWindowState.Minimized
                     FrmDrawRectangle.SendToBack()
                     FrArea.SendToBack()
-                    Process.Start(BasicVideo)
+                    Process.Start("xdg-open", """" & BasicVideo & """")
                 End If
 
 

@@ -20,6 +20,6 @@ Public Class frAbout
     ''' Clicking the credit label opens the library's project page in the default browser.
     ''' </summary>
     Private Sub BasicLabel5_Click(sender As Object, e As EventArgs) Handles BasicLabel5.Click
-        System.Diagnostics.Process.Start("https://github.com/sskodje/ScreenRecorderLib")
+        System.Diagnostics.Process.Start("xdg-open", """https://github.com/sskodje/ScreenRecorderLib""")
     End Sub
 End Class
