@@ -148,8 +148,8 @@ ByVal id As Int32) As Boolean
     Public Function Setimagesize(ByVal text_ As String) As Size
         Dim bmp As New Bitmap(200, 100)
         Dim g As Graphics = Graphics.FromImage(bmp)
-        ' The text is measured with the area-based ImageFontSize_, while ConvertTextToImage draws
-        ' with the ImageFontSize field.
+        ' The text is measured with the area-based ImageFontSize_, the size ConvertTextToImage draws
+        ' it at.
         Dim ClientlSize___3 As SizeF = g.MeasureString(text_, New Font("times new roman", ImageFontSize_))
         Dim p As New PointF(0, 0)
         Dim Rect__1 As New RectangleF(p, ClientlSize___3)
@@ -188,7 +188,7 @@ ByVal id As Int32) As Boolean
     ByVal Height As Integer) As Bitmap
         Dim bmp As New Bitmap(width, Height)
         Using graphics__1 As Graphics = Graphics.FromImage(bmp)
-            Dim font__2 As New Font(fontname, ImageFontSize)
+            Dim font__2 As New Font(fontname, ImageFontSize_)
             ' The background is filled first so the whole bitmap is covered. The text is drawn
             ' from the top-left and is clipped to width x Height.
             graphics__1.FillRectangle(New SolidBrush(bgcolor), 0, 0, bmp.Width, bmp.Height)

@@ -99,4 +99,24 @@ Class BasicTrackBar
         ' Leaving the control ends a drag even while the button is still held.
         CaptureMovement = False
     End Sub
+
+    ''' <summary>
+    ''' Draws the groove along the track, green up to the value, and the thumb centred on the value;
+    ''' the thumb's size is the Track that OnMouseDown hit-tests.
+    ''' </summary>
+    Protected Overrides Sub PaintHook()
+        G.Clear(BG)
+        Dim TL As New Rectangle(10, 10, Width - 21, Height - 21)
+        Track = New Size(10, Height - 2)
+        Dim X As Integer = TL.X + If(Maximum > 0, CInt(TL.Width * (Value / Maximum)), 0)
+        Bar = New Rectangle(TL.X, Height \ 2 - 3, TL.Width, 6)
+        G.FillRectangle(New SolidBrush(Glow), Bar)
+        G.FillRectangle(New SolidBrush(G1), Bar.X, Bar.Y, X - Bar.X, Bar.Height)
+        G.DrawRectangle(New Pen(Edge), Bar)
+        Dim Thumb As New Rectangle(X - Track.Width \ 2, 1, Track.Width - 1, Track.Height - 1)
+        DrawGradient(G2, Edge, Thumb, 90.0F)
+        G.DrawRectangle(P2, Thumb)
+        Thumb.Inflate(-1, -1)
+        G.DrawRectangle(P1, Thumb)
+    End Sub
 End Class

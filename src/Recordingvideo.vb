@@ -67,6 +67,7 @@ nextName:
                 GoTo nextName
             End If
             ScreenRecorder = Recorder.CreateRecorder()
+            ScreenRecorder_option = New ScreenRecorderLib.RecorderOptions
 
             ' The system arrow cursor (OCR_NORMAL, 32512) is replaced only for an existing .cur
             ' file with CustomCursor on; oldCursor is saved first so EndRecording can restore it.
@@ -132,6 +133,7 @@ nextName:
             Mouse_Option_.MouseClickDetectionDuration = 100
             Mouse_Option_.IsMousePointerEnabled = ShowCursor
             Mouse_Option_.MouseClickDetectionMode = MouseDetectionMode.Hook
+            imagefilepath = Nothing
             If SetWatermark Then
 
                 ' The watermark is written as a PNG named by UTC ticks; in image mode WaterText
