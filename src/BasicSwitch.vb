@@ -11,8 +11,6 @@ Class BasicSwitch
 
     Public Sub New()
         SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
-        ' Every press is a click, so quick clicks each toggle.
-        SetStyle(ControlStyles.StandardDoubleClick, False)
         Size = New Size(70, 17)
         Font = New Font("Verdana", 7.0F, FontStyle.Bold)
     End Sub
@@ -29,9 +27,13 @@ Class BasicSwitch
         End Set
     End Property
 
-    Protected Overrides Sub OnClick(e As EventArgs)
-        Checked = Not Checked
-        MyBase.OnClick(e)
+    ''' <summary>
+    ''' Toggles when the left button is let go over the switch; Mono raises no Click for the second
+    ''' press of a quick pair, which must toggle back.
+    ''' </summary>
+    Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+        If e.Button = MouseButtons.Left AndAlso ClientRectangle.Contains(e.Location) Then Checked = Not Checked
+        MyBase.OnMouseUp(e)
     End Sub
 
     ''' <summary>

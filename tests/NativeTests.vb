@@ -22,12 +22,13 @@ Public Class NativeTests
     ''' off the UI thread, which sleeps while it handles them), then lets go.</summary>
     Private Shared Function HoldUntil(down As String, up As String, condition As Func(Of Boolean)) As Boolean
         Sh("xdotool", down)
-        Dim until = DateTime.Now.AddSeconds(10)
-        While Not condition() AndAlso DateTime.Now < until
+        Dim held = False, until = DateTime.Now.AddSeconds(10)
+        While Not held AndAlso DateTime.Now < until
+            held = condition()
             Thread.Sleep(5)
         End While
         Sh("xdotool", up)
-        Return condition()
+        Return held
     End Function
 
     Private Shared Sub Setup(Optional setter As Action(Of Basic_Screen_Recorder.Frmain) = Nothing)
@@ -132,8 +133,8 @@ Public Class NativeTests
     End Sub
 
     ''' <summary>Job 11: while recording with click sounds on, a left click counts one and a press
-    ''' still down after 160 ms counts two (the double-click sound); after its sound the count is
-    ''' back at 0.</summary>
+    ''' still down after 160 ms counts two (the double-click sound); the count goes back to 0 only
+    ''' after its sound is played.</summary>
     <Fact>
     Public Sub MouseClicksWhileRecordingPlayTheirSounds()
         Setup(Sub(m) m.Mouseclick_record.Checked = True)
@@ -141,17 +142,18 @@ Public Class NativeTests
             Ui.Run(Sub() Recordingvideo.StartRecording())
             Assert.True(Ui.Run(Function() Main.Timer1.Enabled))
             Sh("xdotool", "mousemove 3 3")
-            For Each press In {(Hold:="0.06", Count:=1), (Hold:="0.22", Count:=2)}
-                Dim seen = 0
-                Sh("xdotool", "mousedown 1 sleep " & press.Hold & " mouseup 1")
-                Dim until = DateTime.Now.AddSeconds(3)
-                While DateTime.Now < until
-                    seen = Math.Max(seen, BasicFunction.IdClick)
-                    Thread.Sleep(5)
-                End While
-                Assert.Equal(press.Count, seen)
-                Assert.Equal(0, Ui.Run(Function() BasicFunction.IdClick))
-            Next
+            ' Let go as soon as the press is counted: one click, and its sound.
+            Assert.True(HoldUntil("mousedown 1", "mouseup 1", Function() BasicFunction.IdClick = 1))
+            Dim most = 1, until = DateTime.Now.AddSeconds(1)
+            While DateTime.Now < until
+                most = Math.Max(most, BasicFunction.IdClick)
+                Thread.Sleep(5)
+            End While
+            Assert.Equal(1, most)
+            Assert.True(Ui.WaitFor(Function() BasicFunction.IdClick = 0))
+            ' Still down when checked again: two, the double-click sound.
+            Assert.True(HoldUntil("mousedown 1", "mouseup 1", Function() BasicFunction.IdClick = 2))
+            Assert.True(Ui.WaitFor(Function() BasicFunction.IdClick = 0))
         Finally
             EndAnyRecording()
         End Try

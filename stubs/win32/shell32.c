@@ -4,7 +4,6 @@
 #include <string.h>
 #include <errno.h>
 #include <sys/stat.h>
-#include "kernel32_global.h"
 
 typedef struct { unsigned d1; unsigned short d2, d3; unsigned char d4[8]; } GUID;
 
