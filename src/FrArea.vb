@@ -91,6 +91,26 @@ Public Class FrArea
         Next
         MyBase.OnMouseHover(e)
     End Sub
+    ''' <summary>
+    ''' Moves the dragged handle's edges, or the whole area for the center handle, with the pointer,
+    ''' keeping at least 300 x 300.
+    ''' </summary>
+    Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
+        If dragHandle > 0 AndAlso Not IsRecording AndAlso Not IsFullScreen Then
+            Dim dx As Integer = e.X - dragPoint.X, dy As Integer = e.Y - dragPoint.Y
+            Dim l As Integer = oldRect.Left, t As Integer = oldRect.Top, r As Integer = oldRect.Right, b As Integer = oldRect.Bottom
+            If dragHandle = 9 Then
+                l += dx : r += dx : t += dy : b += dy
+            End If
+            If {1, 2, 3}.Contains(dragHandle) Then l = Math.Min(l + dx, r - 300)
+            If {6, 7, 8}.Contains(dragHandle) Then r = Math.Max(r + dx, l + 300)
+            If {1, 4, 6}.Contains(dragHandle) Then t = Math.Min(t + dy, b - 300)
+            If {3, 5, 8}.Contains(dragHandle) Then b = Math.Max(b + dy, t + 300)
+            areaRect = Rectangle.FromLTRB(l, t, r, b)
+            Refresh()
+        End If
+        MyBase.OnMouseMove(e)
+    End Sub
     Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
         If Not IsRecording Then
             If IsFullScreen Then

@@ -46,6 +46,8 @@ Public Class ThemeTests
                    If tab >= 0 Then Main.BasicTabControl1.SelectedIndex = tab
                    Main.BringToFront()
                End Sub)
+        ' Mono reads a just shown form's Location as (0, 0) until the X server reports its place.
+        Ui.WaitFor(Function() Main.Location = Main.PointToScreen(Point.Empty))
         Thread.Sleep(300)
     End Sub
 
@@ -57,7 +59,8 @@ Public Class ThemeTests
         Setup()
         Dim start = Ui.Run(Function() Main.Location)
         Drag(At(Function() Main.BasicTheme1, 100, 15), 40, 30)
-        Assert.True(Ui.WaitFor(Function() Main.Location = start + New Size(40, 30)), $"moved by the drag {start} {Ui.Run(Function() Main.Location)}")
+        Thread.Sleep(500)
+        Assert.True(Ui.WaitFor(Function() Main.Location = start + New Size(40, 30)), "moved by the drag")
         Drag(At(Function() Main.BasicTheme1, 100, 15), -2000, -40)
         Assert.True(Ui.WaitFor(Function() Main.Left = 0 AndAlso Main.Top = start.Y - 10), "stopped at the screen's left edge")
         Ui.Run(Sub() Main.Location = start)
@@ -83,7 +86,9 @@ Public Class ThemeTests
         ' Handle 7, the right side's, lies just outside the area's right edge at mid-height.
         Dim handle As New Point(area.Right + 4, area.Top + area.Height \ 2 + 7)
         Drag(handle, 60, 0)
-        Assert.True(Ui.WaitFor(Function() BasicFunction.areaRect.Width = area.Width + 60), "right handle widened the area")
+        ' The handle's point, 16 px right of the edge, follows the pointer; the left edge stays.
+        Assert.True(Ui.WaitFor(Function() BasicFunction.areaRect.Right + 16 = handle.X + 60), "right handle widened the area")
+        Assert.Equal(area.Left, Ui.Run(Function() BasicFunction.areaRect.Left))
         Ui.Run(Sub() Main.ComBoArea.SelectedIndex = 0)
         Dim full = Ui.Run(Function() BasicFunction.areaRect)
         Drag(New Point(full.Right - 4, full.Top + full.Height \ 2), -60, 0)
@@ -109,11 +114,13 @@ Public Class ThemeTests
                                    Any(Function(r) r.Draw_Type = BasicRectangle.DrawType.Ellipse AndAlso r.Size = New Size(120, 80))), "ellipse added")
         Click(At(Function() Basic_Screen_Recorder.My.Forms.FrmDrawRectangle.BasicButton1))
         Assert.True(Ui.WaitFor(Function() Not Basic_Screen_Recorder.My.Forms.FrmDrawRectangle.BasicButton1.Visible AndAlso
-                                   Main.WindowState = FormWindowState.Normal), "saved and back")
+                                   Main.Visible AndAlso Main.WindowState = FormWindowState.Normal), "saved and back")
         Ui.Run(Sub()
                    With Basic_Screen_Recorder.My.Forms.FrmDrawRectangle
+                       ' Disposed rather than removed: a removed shape may still get a paint, which
+                       ' needs its parent.
                        For Each r In .Controls.OfType(Of BasicRectangle).ToList()
-                           .Controls.Remove(r)
+                           r.Dispose()
                        Next
                        .Hide()
                    End With
