@@ -81,6 +81,11 @@ Public Class ThemeTests
     <Fact>
     Public Sub HandleDragResizesCustomAreaButNotFullScreen()
         Setup(0)
+        Ui.Run(Sub() Main.ComBoArea.SelectedIndex = 0)
+        Dim full = Ui.Run(Function() BasicFunction.areaRect)
+        Drag(New Point(full.Right - 4, full.Top + full.Height \ 2), -60, 0)
+        Assert.Equal(full, Ui.Run(Function() BasicFunction.areaRect))
+        ' Choosing Custom Screen shows the overlay again.
         Ui.Run(Sub() Main.ComBoArea.SelectedIndex = 1)
         Dim area = Ui.Run(Function() BasicFunction.areaRect)
         ' Handle 7, the right side's, lies just outside the area's right edge at mid-height.
@@ -89,11 +94,6 @@ Public Class ThemeTests
         ' The handle's point, 16 px right of the edge, follows the pointer; the left edge stays.
         Assert.True(Ui.WaitFor(Function() BasicFunction.areaRect.Right + 16 = handle.X + 60), "right handle widened the area")
         Assert.Equal(area.Left, Ui.Run(Function() BasicFunction.areaRect.Left))
-        Ui.Run(Sub() Main.ComBoArea.SelectedIndex = 0)
-        Dim full = Ui.Run(Function() BasicFunction.areaRect)
-        Drag(New Point(full.Right - 4, full.Top + full.Height \ 2), -60, 0)
-        Assert.Equal(full, Ui.Run(Function() BasicFunction.areaRect))
-        Ui.Run(Sub() Main.ComBoArea.SelectedIndex = 1)
     End Sub
 
     ''' <summary>Job 14: a drag on the drawing sheet adds a shape of the chosen type; Save hides its
