@@ -8,7 +8,7 @@ if [ -z "$DISPLAY" ]; then
   export DISPLAY=:99
   sleep 1
 fi
-mono stubs/UpdateServer/bin/UpdateServer.exe 8642 &
+mono stubs/UpdateServer/bin/UpdateServer.exe 8642 stubs/UpdateServer/bin/updates.example.pfx &
 trap 'kill $! 2>/dev/null' EXIT
 export http_proxy=http://127.0.0.1:8642 PATH="$PWD/stubs:$PATH"
 mono src/bin/Debug/net48/BasicScreenRecorder.exe

@@ -113,7 +113,7 @@ Public Class BasicComboBox
         Catch
         End Try
 
-        e.Graphics.DrawImage(B.Clone(), 0, 0)
+        e.Graphics.DrawImage(B, 0, 0)
 
         G.Dispose()
         B.Dispose()

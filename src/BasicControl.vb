@@ -28,6 +28,7 @@ Friend Class BasicControl
         SetSize()
         DrawGradient(C3, Color.FromArgb(60, 60, 60), ClientRectangle, 90.0F)
         ' The text is black normally and turns light grey while the mouse is over the control.
+        B1.Dispose()
         If State = MouseState.Over Then B1 = New SolidBrush(Color.FromArgb(222, 222, 222)) Else B1 = New SolidBrush(Color.FromArgb(0, 0, 0))
         DrawText(B1, HorizontalAlignment.Center, -3, 0)
         DrawBorders(P1, 1I)

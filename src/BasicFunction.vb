@@ -111,6 +111,7 @@ ByVal id As Int32) As Boolean
 
             Return GetActiveRectangle
         End If
+        proc.Dispose()
         Dim windowHandle As _
        New System.Runtime.InteropServices.HandleRef(hwnd, hwnd)
         Dim rct As RECT
@@ -256,7 +257,7 @@ ByVal id As Int32) As Boolean
             SetWatermark = .SetWatermark.Checked
             Setwaterimage = .Setwaterimage.Checked
             SetWaterText = .SetWaterText.Checked
-            WatermarkPath = .SetWaterText.Text
+            WatermarkPath = .WaterText.Text
             WaterText = .WaterText.Text
             waterTextColor = .WaterMark_Color.BackColor
             ' Slider value 7 gives opacity 0.7.

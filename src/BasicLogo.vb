@@ -27,10 +27,11 @@ Class BasicLogo
         With G
             .SmoothingMode = SmoothingMode.HighQuality
             .Clear(Drawing.Color.FromArgb(56, 54, 53))
-            Dim _Image As Image = My.Resources._1
-            ' The destination is one pixel smaller than the image each way, so the image is scaled
-            ' slightly rather than drawn 1:1.
-            G.DrawImage(_Image, New Rectangle(0, 0, _Image.Size.Width - 1, _Image.Size.Height - 1))
+            Using _Image As Image = My.Resources._1
+                ' The destination is one pixel smaller than the image each way, so the image is scaled
+                ' slightly rather than drawn 1:1.
+                G.DrawImage(_Image, New Rectangle(0, 0, _Image.Size.Width - 1, _Image.Size.Height - 1))
+            End Using
 
         End With
     End Sub

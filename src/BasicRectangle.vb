@@ -290,7 +290,9 @@ Class BasicRectangle
             ' The Region clips painting and mouse hits to the ellipse of the full client area.
             If DrawType_ = DrawType.Ellipse Then
                 GP.AddEllipse(Rectangle)
+                Dim OldRegion As Region = Region
                 Region = New Region(GP)
+                OldRegion?.Dispose()
                 Rectangle.Inflate(-10, -10)
 
                 Dim Center As New Point(Me.Size.Width / 2, Me.Size.Height / 2)
@@ -401,6 +403,7 @@ Class BasicRectangle
             ' The text is centred, then shifted 2 pixels right. At width 100 with text 40 wide, x
             ' = 50 - 20 + 2 = 32.
             .DrawString(TextToDraw_, f, bb, CInt(rr.Left + rr.Width / 2 - SizeText.Width / 2 + 2), CInt(rr.Height / 2 - SizeText.Height / 2))
+            f.Dispose() : LinePen.Dispose() : FillLinearGB.Dispose() : GP.Dispose()
 
         End With
     End Sub

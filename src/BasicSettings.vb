@@ -241,7 +241,7 @@ Module BasicSettings
         Dim s As New List(Of String)
         Try
             Using Client As New Net.WebClient
-                Dim ServerData As String = Client.DownloadString("http://updates.example/Update/BasicScreenRecorder/Update.xml")
+                Dim ServerData As String = Client.DownloadString("https://updates.example/Update/BasicScreenRecorder/Update.xml")
                 Dim xmlCtr As New Xml.XmlDocument
                 xmlCtr.XmlResolver = Nothing
                 xmlCtr.LoadXml(ServerData)

@@ -28,11 +28,10 @@ Class BasicTimer
             Tmr.Stop()
         ElseIf RecordingStatus_ = RecordingStatus.Start Then
             SW.Start()
-            Threading.Thread.Sleep(100)
-            ' Milliseconds / 10 gives hundredths, e.g. 457 ms gives 45.7, which the "00" format
-            ' rounds to 46; Hours wraps after 23 because it excludes whole days.
+            ' Milliseconds \ 10 gives whole hundredths, e.g. 457 ms and 999 ms give 45 and 99;
+            ' Hours wraps after 23 because it excludes whole days.
             elapsedTime = String.Format("{0:00}:{1:00}:{2:00}.{3:00}", SW.Elapsed.Hours,
-            SW.Elapsed.Minutes, SW.Elapsed.Seconds, SW.Elapsed.Milliseconds / 10)
+            SW.Elapsed.Minutes, SW.Elapsed.Seconds, SW.Elapsed.Milliseconds \ 10)
             Refresh()
         End If
     End Sub

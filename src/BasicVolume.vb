@@ -58,6 +58,7 @@ Friend Class BasicVolume
         End Get
         Set(value As Integer)
             Value_ = value
+            Setvalue(value)
             Invalidate()
         End Set
     End Property
@@ -86,6 +87,7 @@ Friend Class BasicVolume
             Dim LineColor As New SolidBrush(Drawing.Color.FromArgb(190, 91, 192, 248))
 
             If IsMouve = True Then
+                LineColor.Dispose()
                 LineColor = New SolidBrush(Color.DodgerBlue)
             End If
 
@@ -121,6 +123,7 @@ Friend Class BasicVolume
                     .DrawString("100", New Font("Segoe", 6.5F), Brushes.White, New Point(0, 0))
                 End If
             End Using
+            LinePen.Dispose() : LineColor.Dispose()
 
         End With
 

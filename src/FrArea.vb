@@ -137,7 +137,9 @@ Public Class FrArea
             If areaRect.Height < 300 Then areaRect.Height = 300
             Dim alphaBrush As New SolidBrush(Color.DodgerBlue)
             Dim br As New HatchBrush(HatchStyle.Percent50, Color.FromArgb(234, 224, 218), Color.FromArgb(60, 60, 60))
-            e.Graphics.DrawRectangle(New Pen(br, 3), areaRect)
+            Using Border As New Pen(br, 3)
+                e.Graphics.DrawRectangle(Border, areaRect)
+            End Using
             Dim handleRegion As New Region(Rectangle.Empty)
             Dim m As Integer = 9
             ' The center move handle is hidden when the area cannot be moved.
@@ -170,6 +172,7 @@ Public Class FrArea
                     Case Else
                 End Select
             Next i
+            region_0.Dispose() : handleRegion.Dispose() : br.Dispose() : alphaBrush.Dispose()
         Catch ex As Exception
 
         End Try

@@ -109,13 +109,15 @@ Public Class Frmain
     Private Sub BtnSelectWatermark_Click(sender As Object, e As EventArgs) Handles BtnSelectWatermark.Click
         Dim FileC As New OpenFileDialog With {.Filter = "images |*.bmp;*.jpg;*.gif;*.png;*.jpeg"}
         If FileC.ShowDialog = Windows.Forms.DialogResult.OK Then
-            If CheckSize(System.Drawing.Image.FromFile(FileC.FileName)) = False Then
-                MsgBox("Select another image size", MsgBoxStyle.Information, "Info")
-            Else
-                ' WaterText holds either the watermark text or the image path, depending on the
-                ' radio choice.
-                WaterText.Text = FileC.FileName
-            End If
+            Using Picture As System.Drawing.Image = System.Drawing.Image.FromFile(FileC.FileName)
+                If CheckSize(Picture) = False Then
+                    MsgBox("Select another image size", MsgBoxStyle.Information, "Info")
+                Else
+                    ' WaterText holds either the watermark text or the image path, depending on the
+                    ' radio choice.
+                    WaterText.Text = FileC.FileName
+                End If
+            End Using
         End If
     End Sub
     Private Sub ShowTimer_CheckedChanged(sender As Object) Handles ShowTimer.CheckedChanged

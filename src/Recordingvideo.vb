@@ -107,7 +107,7 @@ nextName:
             ' The first device the system lists is used.
             Dim inputDevice As AudioDevice = (Recorder.GetSystemAudioDevices(AudioDeviceSource.InputDevices).FirstOrDefault())
             Dim outputDevice As AudioDevice = (Recorder.GetSystemAudioDevices(AudioDeviceSource.OutputDevices).FirstOrDefault())
-            audio_options.AudioOutputDevice = outputDevice.DeviceName
+            audio_options.AudioOutputDevice = outputDevice?.DeviceName
 
             Dim videoEncoderOptions As VideoEncoderOptions = New VideoEncoderOptions
             videoEncoderOptions.Bitrate = 4000000
@@ -141,7 +141,9 @@ nextName:
                 imagefilepath = Basicimagefolder & "\" & DateTime.UtcNow.Ticks & ".png"
                 If Setwaterimage Then
                     If File.Exists(WaterText) Then
-                        NewImage = ChangeOpacity(System.Drawing.Image.FromFile(WaterText), WaterMarkOpacity)
+                        Using Source As System.Drawing.Image = System.Drawing.Image.FromFile(WaterText)
+                            NewImage = ChangeOpacity(Source, WaterMarkOpacity)
+                        End Using
                         If File.Exists(imagefilepath) Then
                             File.Delete(imagefilepath)
                         End If
@@ -191,7 +193,9 @@ nextName:
 
             ScreenRecorder.Record(_outputFile)
         Catch ex As Exception
-
+            ' The recording never started: the buttons, timer and windows go back, and the user is told why.
+            EndRecording()
+            MsgBox(ex.Message)
         End Try
 
 
@@ -201,8 +205,9 @@ nextName:
     ''' </summary>
     Public Function Getimagesize(ByVal img_ As String) As ScreenSize
         If File.Exists(img_) Then
-            Dim Img_Load As Image = System.Drawing.Bitmap.FromFile(img_)
-            Return New ScreenSize(Img_Load.Width, Img_Load.Height)
+            Using Img_Load As Image = System.Drawing.Bitmap.FromFile(img_)
+                Return New ScreenSize(Img_Load.Width, Img_Load.Height)
+            End Using
         Else
             Return New ScreenSize(0, 0)
         End If

@@ -13,9 +13,10 @@ Class StopButton
     Dim WithEvents Tmr As New Timer With {.Interval = 300}
     Private RecordingStatus_ As RecordingStatus
     Private Sub StartTmr() Handles Tmr.Tick
-        ' No repaint is requested here, so the red face returns only on the next paint.
+        ' On a stop the face is repainted red at once.
         If SetRecordingStatus = RecordingStatus.StopRecording Then
             Icolor = 0
+            Refresh()
             Tmr.Stop()
         ElseIf SetRecordingStatus = RecordingStatus.StarRecording Then
             Icolor += 1

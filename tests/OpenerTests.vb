@@ -16,7 +16,7 @@ Public Class OpenerTests
         Dim update As List(Of String) = BasicSettings.CheckUpdate()
         Assert.NotNull(update)
         Assert.Equal({"1.1.0.0", "12.5 MB", "2024-05-01",
-                      "http://updates.example/Download/BasicScreenRecorder.zip",
+                      "https://updates.example/Download/BasicScreenRecorder.zip",
                       "Faster start and smaller videos."}, update)
     End Sub
 

@@ -28,15 +28,25 @@ Public Class RecordingTests
         Return dir
     End Function
 
+    ''' <summary>The longest wait for the UI thread while the last recording ran, in milliseconds.</summary>
+    Private Shared Slowest As Long
+
     ''' <summary>
     ''' Records for the given stretches of milliseconds, each after the first following a click
     ''' on pause, and returns the one video left in the folder.
     ''' </summary>
     Private Shared Function Record(dir As String, ParamArray stretches As Integer()) As String
         Ui.Run(Sub() Recordingvideo.StartRecording())
+        Slowest = 0
         For i = 0 To stretches.Length - 1
             If i > 0 Then Ui.Run(Sub() Recordingvideo.PauseRecording())
-            Thread.Sleep(stretches(i))
+            Dim stretch = Stopwatch.StartNew()
+            While stretch.ElapsedMilliseconds < stretches(i)
+                Dim wait = Stopwatch.StartNew()
+                Ui.Run(Sub() Return)
+                Slowest = Math.Max(Slowest, wait.ElapsedMilliseconds)
+                Thread.Sleep(20)
+            End While
         Next
         If stretches.Length > 1 Then
             Ui.Run(Sub() Recordingvideo.EndRecording())
@@ -81,10 +91,31 @@ Public Class RecordingTests
     <Fact>
     Public Sub RecordingLeavesAPlayableVideoOfTheScreenSize()
         Dim file = Record(Prepare(), 1500)
+        ' The timer's ticks leave the UI thread free while recording.
+        Assert.InRange(Slowest, 0, 60)
         Dim screen = My.Computer.Screen.Bounds
         Assert.Equal($"h264,{screen.Width},{screen.Height},yuv420p", Probe(file, "stream=codec_name,width,height,pix_fmt -select_streams v"))
         ' Every frame decodes without an error.
         Assert.Equal("", Run("ffmpeg", $"-v error -i ""{file}"" -f null -"))
+
+        ' A recording that cannot start, here for a damaged watermark picture, is ended and the user told.
+        Dim damaged = Path.Combine(Path.GetTempPath(), "damaged.png")
+        IO.File.WriteAllText(damaged, "not a picture")
+        Dim dir = Prepare(Sub(m)
+                              m.SetWatermark.Checked = True
+                              m.Setwaterimage.Checked = True
+                              m.SetWaterText.Checked = False
+                              m.WaterText.Text = damaged
+                          End Sub)
+        Ui.Run(Sub() Basic_Screen_Recorder.My.Forms.Frmain.BeginInvoke(New Action(AddressOf Recordingvideo.StartRecording)))
+        Dim message As Form = Nothing
+        Assert.True(Ui.WaitFor(Function()
+                                   message = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                                   Return message IsNot Nothing
+                               End Function), "no message was shown")
+        Assert.False(Ui.Run(Function() BasicFunction.IsRecording OrElse Basic_Screen_Recorder.My.Forms.Frmain.BasicRoundButton1.Status <> BasicRoundButton.RecordStatus.None))
+        Ui.Run(Sub() message.Close())
+        Assert.Empty(Directory.GetFiles(dir, "Record_*.mp4"))
     End Sub
 
     ''' <summary>Job 7: the paused stretch is left out of the video.</summary>
@@ -92,12 +123,31 @@ Public Class RecordingTests
     Public Sub PausedTimeIsLeftOut()
         Dim file = Record(Prepare(), 1500, 2500, 1500)
         Assert.InRange(Double.Parse(Probe(file, "format=duration"), CultureInfo.InvariantCulture), 2.6, 3.7)
+
+        ' Paused while its blink shows blue, the stop button's face turns red on the screen.
+        Prepare()
+        Ui.Run(Sub() Recordingvideo.StartRecording())
+        Dim face = Ui.Run(Function() BasicFunction.BtnStopRecording.PointToScreen(New Point(14, 14)))
+        Dim onScreen = Function()
+                           Using b As New Bitmap(1, 1), g = Graphics.FromImage(b)
+                               g.CopyFromScreen(face, Point.Empty, New Size(1, 1))
+                               Return b.GetPixel(0, 0).ToArgb()
+                           End Using
+                       End Function
+        Assert.True(Ui.WaitFor(Function()
+                                   If onScreen() <> Color.FromArgb(91, 192, 248).ToArgb() Then Return False
+                                   Recordingvideo.PauseRecording()
+                                   Return True
+                               End Function), "the face never showed blue")
+        Thread.Sleep(700)
+        Dim paused = Ui.Run(onScreen)
+        Ui.Run(Sub() Recordingvideo.EndRecording())
+        Assert.Equal(Color.Red.ToArgb(), paused)
     End Sub
 
     ''' <summary>Job 12: the text and the image are seen in the middle at the set opacity.</summary>
     <Fact>
     Public Sub WatermarkIsSeenInTheMiddleAtItsOpacity()
-        Dim plain = Frame(Record(Prepare(), 1500))
         Dim red = Path.Combine(Path.GetTempPath(), "watermark_red.png")
         Using b As New Bitmap(80, 80), g = Graphics.FromImage(b)
             g.Clear(Color.Red)
@@ -110,6 +160,9 @@ Public Class RecordingTests
                                              m.WaterText.Text = red
                                              m.WatermarkOpacity.Value = 5
                                          End Sub), 1500))
+        Assert.Equal(red, BasicFunction.WatermarkPath)
+        ' Recorded after it with the watermark off, the plain video has none.
+        Dim plain = Frame(Record(Prepare(), 1500))
         ' At opacity 0.5 each colour goes half the way from the screen to pure red.
         Dim before = MeanMiddle(plain, 10), after = MeanMiddle(image, 10)
         Dim expected = {255.0, 0.0, 0.0}
@@ -138,7 +191,6 @@ Public Class RecordingTests
     ''' <summary>Job 13: the audio track follows the Audio tab, and there is none with both sources off.</summary>
     <Fact>
     Public Sub AudioTrackFollowsTheAudioTab()
-        Assert.Equal("", Probe(Record(Prepare(), 800), "stream=channels -select_streams a"))
         Dim mono = Record(Prepare(Sub(m)
                                       m.Microphone_record.Checked = True
                                       m.Monochannels.Checked = True
@@ -149,7 +201,12 @@ Public Class RecordingTests
                                         m.Speaker_record.Checked = True
                                         m.StereoChannels.Checked = True
                                         m.Combo_Bitrate.SelectedIndex = 3
+                                        m.Speaker_Volume.value = 100
                                     End Sub), 1000)
+        ' Volume 100 gives the speaker twice its own level.
+        Assert.Equal(2.0F, BasicFunction.OutputVolume)
+        ' Recorded after them with both sources off, the video has no audio track.
+        Assert.Equal("", Probe(Record(Prepare(), 800), "stream=channels -select_streams a"))
         For Each c In {(mono, 1, 96), (stereo, 2, 192)}
             Dim a = Probe(c.Item1, "stream=channels,bit_rate -select_streams a").Split(","c)
             Assert.Equal(c.Item2, CInt(a(0)))

@@ -9,7 +9,7 @@ if [ -z "$DISPLAY" ]; then
   export DISPLAY=:98
   sleep 1
 fi
-mono stubs/UpdateServer/bin/UpdateServer.exe 8642 &
+mono stubs/UpdateServer/bin/UpdateServer.exe 8642 stubs/UpdateServer/bin/updates.example.pfx &
 server=$!
 trap 'kill $server ${xvfb:-} 2>/dev/null' EXIT
 export http_proxy=http://127.0.0.1:8642 PATH="$PWD/stubs:$PATH"
