@@ -79,11 +79,6 @@ Module Program
             End Using
             Return
         End If
-        Dim absolute As Uri = Nothing
-        If Uri.TryCreate(target, UriKind.Absolute, absolute) AndAlso
-           (absolute.Scheme = Uri.UriSchemeHttp OrElse absolute.Scheme = Uri.UriSchemeHttps) Then
-            target = absolute.AbsolutePath
-        End If
         Dim query As Integer = target.IndexOf("?"c)
         If query >= 0 Then target = target.Substring(0, query)
 
