@@ -1,5 +1,4 @@
 Imports System.Runtime.InteropServices
-Imports System.UInt32
 Imports ScreenRecorderLib
 Module BasicFunction
     Private Declare Function SHGetKnownFolderPath Lib "shell32.dll" Alias "SHGetKnownFolderPath" (<MarshalAs(UnmanagedType.LPStruct)> ByVal rfid As Guid, ByVal dwFlags As UInteger, ByVal hToken As IntPtr, ByRef pszPath As IntPtr) As Integer
@@ -78,9 +77,9 @@ ByVal id As Int32) As Boolean
 
         Dim folderPath As IntPtr
         Dim result As Integer
-        Dim KnownFolderPicture = Guid.Parse("{18989B1D-99B5-455B-841C-AB7C74E4DDFC}")
+        Dim KnownFolderVideos = Guid.Parse("{18989B1D-99B5-455B-841C-AB7C74E4DDFC}")
         ' A result of 0 means success. Any failure returns an empty string instead of a path.
-        result = SHGetKnownFolderPath(KnownFolderPicture, 16384, New IntPtr(0), folderPath)
+        result = SHGetKnownFolderPath(KnownFolderVideos, 16384, New IntPtr(0), folderPath)
         If result = 0 Then
             Return Marshal.PtrToStringUni(folderPath)
         Else
@@ -130,7 +129,7 @@ ByVal id As Int32) As Boolean
     End Function
     Public Function ChangeOpacity(ByVal img As Image, ByVal opacityvalue As Single) As Bitmap
         Dim bmp As New Bitmap(img.Width, img.Height)
-        Dim graphics__1 As Graphics = Graphics.FromImage(bmp)
+        Dim g As Graphics = Graphics.FromImage(bmp)
         Dim colormatrix As New Imaging.ColorMatrix()
         ' Matrix33 scales the alpha channel. 0 gives fully transparent and 1 leaves the image
         ' unchanged. The other entries stay at identity, so the colours are untouched.
@@ -138,11 +137,11 @@ ByVal id As Int32) As Boolean
         Dim imgAttribute As New Imaging.ImageAttributes()
         imgAttribute.SetColorMatrix(colormatrix, Imaging.ColorMatrixFlag.[Default],
                                     Imaging.ColorAdjustType.Bitmap)
-        graphics__1.DrawImage(img,
+        g.DrawImage(img,
         New Rectangle(0, 0, bmp.Width, bmp.Height),
         0, 0, img.Width, img.Height,
         GraphicsUnit.Pixel, imgAttribute)
-        graphics__1.Dispose()
+        g.Dispose()
         ' The caller owns the returned bitmap and must dispose it.
         Return bmp
     End Function
@@ -151,12 +150,9 @@ ByVal id As Int32) As Boolean
         Dim g As Graphics = Graphics.FromImage(bmp)
         ' The text is measured with the area-based ImageFontSize_, the size ConvertTextToImage draws
         ' it at.
-        Dim ClientlSize___3 As SizeF = g.MeasureString(text_, New Font("times new roman", ImageFontSize_))
-        Dim p As New PointF(0, 0)
-        Dim Rect__1 As New RectangleF(p, ClientlSize___3)
-        Dim r As New Rectangle(0, 0, 200, 100)
+        Dim textSize As SizeF = g.MeasureString(text_, New Font("times new roman", ImageFontSize_))
         ' The fractional SizeF width and height are converted to whole pixels here.
-        Setimagesize = New Size(ClientlSize___3.Width, ClientlSize___3.Height)
+        Setimagesize = New Size(textSize.Width, textSize.Height)
     End Function
     Public Function ImageFontSize_() As Integer
 
@@ -188,15 +184,15 @@ ByVal id As Int32) As Boolean
     ByVal bgcolor As Color, ByVal fcolor As Color, ByVal width As Integer,
     ByVal Height As Integer) As Bitmap
         Dim bmp As New Bitmap(width, Height)
-        Using graphics__1 As Graphics = Graphics.FromImage(bmp)
-            Dim font__2 As New Font(fontname, ImageFontSize_)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            Dim textFont As New Font(fontname, ImageFontSize_)
             ' The background is filled first so the whole bitmap is covered. The text is drawn
             ' from the top-left and is clipped to width x Height.
-            graphics__1.FillRectangle(New SolidBrush(bgcolor), 0, 0, bmp.Width, bmp.Height)
-            graphics__1.DrawString(txt, font__2, New SolidBrush(fcolor), 0, 0)
-            graphics__1.Flush()
-            font__2.Dispose()
-            graphics__1.Dispose()
+            g.FillRectangle(New SolidBrush(bgcolor), 0, 0, bmp.Width, bmp.Height)
+            g.DrawString(txt, textFont, New SolidBrush(fcolor), 0, 0)
+            g.Flush()
+            textFont.Dispose()
+            g.Dispose()
         End Using
         Return bmp
     End Function
@@ -209,7 +205,7 @@ ByVal id As Int32) As Boolean
     Public Sub Click_pause() Handles btnpause.Click
         Recordingvideo.PauseRecording()
     End Sub
-    Public Sub EndRecordingX() Handles BtnStopRecording.Click
+    Public Sub Click_stop() Handles BtnStopRecording.Click
         Recordingvideo.EndRecording()
     End Sub
     Public Function DrawMode() As Integer
@@ -295,11 +291,10 @@ ByVal id As Int32) As Boolean
     End Sub
 
     Private Function HexConverter(ByVal c As Color) As String
-        Dim MyColor As Color = c
         ' The alpha channel is dropped, giving "#RRGGBB". For example, Color.Red gives "#FF0000".
-        Dim hex As String = "#" & MyColor.R.ToString("X2") _
-            & MyColor.G.ToString("X2") _
-            & MyColor.B.ToString("X2")
+        Dim hex As String = "#" & c.R.ToString("X2") _
+            & c.G.ToString("X2") _
+            & c.B.ToString("X2")
         Return hex
     End Function
     ''' <summary>
