@@ -50,7 +50,7 @@ Class BasicTimer
     ''' <summary>
     ''' Any state other than Pause becomes Pause, including Stop_Recording.
     ''' </summary>
-    Public Sub PauseStarRecording()
+    Public Sub PauseStartRecording()
         If SetRecordingStatus = RecordingStatus.Pause Then
             SetRecordingStatus = RecordingStatus.Start
         Else

@@ -69,13 +69,13 @@ nextName:
             ScreenRecorder = Recorder.CreateRecorder()
             ScreenRecorder_option = New ScreenRecorderLib.RecorderOptions
 
-            ' The system arrow cursor (OCR_NORMAL, 32512) is replaced only for an existing .cur
+            ' The system arrow cursor (OCR_NORMAL) is replaced only for an existing .cur
             ' file with CustomCursor on; oldCursor is saved first so EndRecording can restore it.
             If File.Exists(CursorPath) Then
                 If CustomCursor = True Then
                     If Path.GetExtension(CursorPath).ToLower = ".cur" Then
                         oldCursor = CopyIcon(Cursors.Default.CopyHandle)
-                        SetSystemCursor(CopyIcon(LoadCursorFromFile(CursorPath)), 32512)
+                        SetSystemCursor(CopyIcon(LoadCursorFromFile(CursorPath)), OCR_NORMAL)
                     End If
                 End If
             End If
@@ -120,19 +120,19 @@ nextName:
             videoEncoderOptions.IsMp4FastStartEnabled = True
             videoEncoderOptions.IsThrottlingDisabled = False
 
-            Dim MP_164VIdeo = New H264VideoEncoder()
-            MP_164VIdeo.BitrateMode = H264BitrateControlMode.CBR
-            MP_164VIdeo.EncoderProfile = H264Profile.Main
-            Dim Mouse_Option_ = New ScreenRecorderLib.MouseOptions
+            Dim h264_encoder = New H264VideoEncoder()
+            h264_encoder.BitrateMode = H264BitrateControlMode.CBR
+            h264_encoder.EncoderProfile = H264Profile.Main
+            Dim mouse_options = New ScreenRecorderLib.MouseOptions
 
-            Mouse_Option_.IsMouseClicksDetected = HighlightCursor
+            mouse_options.IsMouseClicksDetected = HighlightCursor
 
-            Mouse_Option_.MouseLeftClickDetectionColor = MouseLeftClickColor
-            Mouse_Option_.MouseRightClickDetectionColor = MouseRightClickColor
-            Mouse_Option_.MouseClickDetectionRadius = 30
-            Mouse_Option_.MouseClickDetectionDuration = 100
-            Mouse_Option_.IsMousePointerEnabled = ShowCursor
-            Mouse_Option_.MouseClickDetectionMode = MouseDetectionMode.Hook
+            mouse_options.MouseLeftClickDetectionColor = MouseLeftClickColor
+            mouse_options.MouseRightClickDetectionColor = MouseRightClickColor
+            mouse_options.MouseClickDetectionRadius = 30
+            mouse_options.MouseClickDetectionDuration = 100
+            mouse_options.IsMousePointerEnabled = ShowCursor
+            mouse_options.MouseClickDetectionMode = MouseDetectionMode.Hook
             imagefilepath = Nothing
             If SetWatermark Then
 
@@ -182,7 +182,7 @@ nextName:
             If File.Exists(imagefilepath) Then
                 ScreenRecorder_option.OverlayOptions = overlayOptions
             End If
-            ScreenRecorder_option.MouseOptions = Mouse_Option_
+            ScreenRecorder_option.MouseOptions = mouse_options
 
             ScreenRecorder_option.OutputOptions = ScreenRecorder_OutputOptions
 
@@ -226,7 +226,7 @@ nextName:
         ElseIf ScreenRecorder.Status = RecorderStatus.Recording Then
             ScreenRecorder.Pause()
             BtnStopRecording.StartRecording()
-            TimerRec.PauseStarRecording()
+            TimerRec.PauseStartRecording()
         Else
             ScreenRecorder.Resume()
             BtnStopRecording.StartRecording()
@@ -249,7 +249,7 @@ nextName:
             BtnStopRecording.StartRecording()
             TimerRec.StartRecording()
             ' Puts back the cursor held in oldCursor as the system arrow.
-            SetSystemCursor(CopyIcon(oldCursor), 32512)
+            SetSystemCursor(CopyIcon(oldCursor), OCR_NORMAL)
 
             FrArea.Close()
             FrmDrawRectangle.Close()
