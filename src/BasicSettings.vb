@@ -18,17 +18,16 @@ Module BasicSettings
         Return 1
     End Function
     Public Function Status(ByVal Appname As String, ByVal keyname As String)
-        Dim x As Integer
         Dim result As New StringBuilder(500)
         Try
-            x = GetPrivateProfileString(Appname, keyname, "", result, result.Capacity, ConfigPath)
+            GetPrivateProfileString(Appname, keyname, "", result, result.Capacity, ConfigPath)
 
             Return result.ToString()
         Catch ex As Exception
         End Try
         Return 0
     End Function
-    Public Sub Starup()
+    Public Sub Startup()
         Try
             If Not File.Exists(ConfigPath) Then
                 File.WriteAllBytes(ConfigPath, My.Resources.BasicConfig)
@@ -47,14 +46,10 @@ Module BasicSettings
         End Try
 
 
-        'Soudtracks
-        Dim buffer As Byte() = New Byte(4096) {}
-        Dim bytesRead As Integer
-
+        'Soundtracks
         If Not File.Exists(ClickSound) Then
             Using fs As New FileStream(ClickSound, FileMode.Create, FileAccess.Write)
                 My.Resources.click.CopyTo(fs)
-                fs.Write(buffer, 0, bytesRead)
             End Using
 
         End If
@@ -62,7 +57,6 @@ Module BasicSettings
         If Not File.Exists(DoubleClickSound) Then
             Using fs As New FileStream(DoubleClickSound, FileMode.Create, FileAccess.Write)
                 My.Resources.doubleclick.CopyTo(fs)
-                fs.Write(buffer, 0, bytesRead)
             End Using
 
         End If

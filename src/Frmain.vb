@@ -16,7 +16,7 @@ Public Class Frmain
     Private Sub Frmain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Location = New Point(CInt(My.Computer.Screen.Bounds.Width / 2 - Me.Width / 2), CInt(My.Computer.Screen.Bounds.Height / 2 - Me.Height / 2))
         Control.CheckForIllegalCrossThreadCalls = False
-        BasicSettings.Starup()
+        BasicSettings.Startup()
         ' Setting the index raises SelectedIndexChanged, so SelectArea runs once at load with
         ' "Custom Screen".
         ComBoArea.SelectedIndex = 1
