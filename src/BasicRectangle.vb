@@ -278,9 +278,9 @@ Class BasicRectangle
             .CompositingMode = CompositingMode.SourceOver
             Dim Rectangle As Drawing.Rectangle = ClientRectangle
             Dim GP As New GraphicsPath
-            Dim FillLinearGB As New SolidBrush(Color_)
+            Dim LineBrush As New SolidBrush(Color_)
 
-            Dim LinePen As New Pen(FillLinearGB, 4)
+            Dim LinePen As New Pen(LineBrush, 4)
             If Line_Type = LineType.Dashed Then
                 LinePen.DashStyle = Drawing2D.DashStyle.Dash
             Else
@@ -293,11 +293,6 @@ Class BasicRectangle
                 Dim OldRegion As Region = Region
                 Region = New Region(GP)
                 OldRegion?.Dispose()
-                Rectangle.Inflate(-10, -10)
-
-                Dim Center As New Point(Me.Size.Width / 2, Me.Size.Height / 2)
-                Rectangle = New Rectangle(Center, New Drawing.Size(1, 1))
-                Rectangle.Inflate(9, 9)
 
                 ' Fill mode uses only fillcolor and ignores LineColor and dashing. Draw mode
                 ' paints BasicFunction.DrawColor and then outlines the ellipse inset by 4.
@@ -351,9 +346,6 @@ Class BasicRectangle
             'Initialisation 
             Dim f = New Font("times new roman", 15, FontStyle.Bold)
 
-            Dim ForeColorPlusHalf As Color = Color.FromArgb(200, Color.Black)
-
-            Dim ForeColorPlusSixty As Color = Color.FromArgb(200, Color.Black)
             Dim bb As Brush = Brushes.Black
             Dim rr As Rectangle = New Rectangle(0, 0, Me.Width, Me.Height)
 
@@ -397,13 +389,10 @@ Class BasicRectangle
                 bb = myGradientBrush
 
             End If
-            rr = New Rectangle(0, 0, Me.Width, Me.Height)
-            Dim stringPoint = New Point(rr.Left + rr.Width / 2 - SizeText.Width / 2, rr.Top + rr.Height / 2 - SizeText.Height / 2)
-
             ' The text is centred, then shifted 2 pixels right. At width 100 with text 40 wide, x
             ' = 50 - 20 + 2 = 32.
             .DrawString(TextToDraw_, f, bb, CInt(rr.Left + rr.Width / 2 - SizeText.Width / 2 + 2), CInt(rr.Height / 2 - SizeText.Height / 2))
-            f.Dispose() : LinePen.Dispose() : FillLinearGB.Dispose() : GP.Dispose()
+            f.Dispose() : LinePen.Dispose() : LineBrush.Dispose() : GP.Dispose()
 
         End With
     End Sub

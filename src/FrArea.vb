@@ -33,8 +33,6 @@ Public Class FrArea
         DoubleBuffered = True
 
     End Sub
-    Dim diff As Integer
-    Dim diffx As Integer
     ''' <summary>
     ''' The capture area stays fixed while recording or in full screen.
     ''' </summary>
@@ -127,15 +125,14 @@ Public Class FrArea
             Dim g As Graphics = e.Graphics
             ' The gray fill keeps the overlay and the areas under child controls transparent.
             g.FillRectangle(Brushes.Gray, New Rectangle(0, 0, Me.Width, Me.Height))
-            Dim region_0 As New Region(Rectangle.Empty)
+            Dim controlsRegion As New Region(Rectangle.Empty)
             For Each ctrl As Control In Me.Controls
-                region_0.Union(ctrl.Bounds)
+                controlsRegion.Union(ctrl.Bounds)
             Next
-            g.FillRegion(Brushes.Gray, region_0)
+            g.FillRegion(Brushes.Gray, controlsRegion)
             ' This sets the 300 x 300 minimum on areaRect itself, not just on the drawing.
             If areaRect.Width < 300 Then areaRect.Width = 300
             If areaRect.Height < 300 Then areaRect.Height = 300
-            Dim alphaBrush As New SolidBrush(Color.DodgerBlue)
             Dim br As New HatchBrush(HatchStyle.Percent50, Color.FromArgb(234, 224, 218), Color.FromArgb(60, 60, 60))
             Using Border As New Pen(br, 3)
                 e.Graphics.DrawRectangle(Border, areaRect)
@@ -172,7 +169,7 @@ Public Class FrArea
                     Case Else
                 End Select
             Next i
-            region_0.Dispose() : handleRegion.Dispose() : br.Dispose() : alphaBrush.Dispose()
+            controlsRegion.Dispose() : handleRegion.Dispose() : br.Dispose()
         Catch ex As Exception
 
         End Try

@@ -10,7 +10,6 @@ Public Class FrmDrawRectangle
     Dim LocationXY As New Point
     Dim LocationX1Y1 As New Point
     Dim BasicRectangle As New BasicRectangle
-    Dim StartPoint As Point
     Dim StartpointX As Integer = 0
     Dim endpointX As Integer = 0
     Dim StartpointY As Integer = 0
@@ -32,11 +31,11 @@ Public Class FrmDrawRectangle
     ''' Sets background, pen and key to one colour; Save passes black, so black areas turn
     ''' see-through.
     ''' </summary>
-    Sub Ref(Color__ As Color)
-        pen_ = New Pen(New SolidBrush(Color__))
-        Me.BackColor = Color__
-        TransparencyKey = Color__
-        DrawColor = Color__
+    Sub Ref(keyColor As Color)
+        pen_ = New Pen(New SolidBrush(keyColor))
+        Me.BackColor = keyColor
+        TransparencyKey = keyColor
+        DrawColor = keyColor
         Refresh()
     End Sub
     Private Sub FrmDrawRectangle_MouseDown(sender As Object, e As MouseEventArgs) Handles MyBase.MouseDown
@@ -54,7 +53,6 @@ Public Class FrmDrawRectangle
         If isDown Then
             IsMove = True
 
-            StartPoint = LocationX1Y1
             LocationX1Y1 = e.Location
             pen_ = Pens.Red
             endpointX = e.X
@@ -81,27 +79,26 @@ Public Class FrmDrawRectangle
             BasicRectangle.Location = GetRect.Location
             BasicRectangle.Draw_Type = DrawType()
             BasicRectangle.Line_Type = DashStyle_()
-            ' -16777216 is opaque black as a signed ARGB value (0xFF000000). Black is swapped for
-            ' (0,0,1) because once the key is black, black strokes would vanish.
-            If Frmain.Line_Color.BackColor.ToArgb <> -16777216 Then
+            ' Black is swapped for (0,0,1) because once the key is black, black strokes would vanish.
+            If Frmain.Line_Color.BackColor.ToArgb <> Color.Black.ToArgb Then
                 BasicRectangle.LineColor = Color.FromArgb(Frmain.Line_Color.BackColor.ToArgb)
             Else
                 BasicRectangle.LineColor = Color.FromArgb(0, 0, 1)
             End If
 
-            If Frmain.Text_Color.BackColor.ToArgb <> -16777216 Then
+            If Frmain.Text_Color.BackColor.ToArgb <> Color.Black.ToArgb Then
                 BasicRectangle.ForeColor = Color.FromArgb(Frmain.Text_Color.BackColor.ToArgb)
             Else
                 BasicRectangle.ForeColor = Color.FromArgb(0, 0, 1)
             End If
 
-            If Frmain.Fill_Color.BackColor.ToArgb <> -16777216 Then
+            If Frmain.Fill_Color.BackColor.ToArgb <> Color.Black.ToArgb Then
                 BasicRectangle.fillcolor = Color.FromArgb(Frmain.Fill_Color.BackColor.ToArgb)
             Else
                 BasicRectangle.fillcolor = Color.FromArgb(0, 0, 1)
             End If
 
-            If (DrawType) = 2 Then
+            If DrawType() = 2 Then
                 BasicRectangle.StartPoint = New Point(StartpointX, endpointX)
                 BasicRectangle.EndPoint = New Point(StartpointY, endpointY)
                 ' The shorter side is fixed at 16: a 200x30 drag gives 200x16, a 30x200 drag gives
