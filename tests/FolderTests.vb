@@ -3,7 +3,7 @@ Public Class FolderTests
         Process.Start("xdotool", $"mousemove {p.X} {p.Y} click 1").WaitForExit()
     End Sub
 
-    ''' <summary>Job 5: Select Directory puts the folder chosen in the dialog in the Save box.</summary>
+    ''' <summary>Select Directory puts the folder chosen in the dialog in the Save box.</summary>
     <Fact>
     Public Sub SelectDirectoryPutsTheChosenFolderInTheBox()
         Ui.StartMain()

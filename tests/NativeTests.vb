@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs that go through the Windows functions the program calls (stubs/win32 on X11): settings
+''' Tests that go through the Windows functions the program calls (stubs/win32 on X11): settings
 ''' files, the active window, hotkeys and mouse buttons on the X display, the system cursor.
 ''' </summary>
 Public Class NativeTests
@@ -53,7 +53,7 @@ Public Class NativeTests
                End Sub)
     End Sub
 
-    ''' <summary>Job 15: what SaveConfig writes to the settings file, LoadConfig puts back.</summary>
+    ''' <summary>What SaveConfig writes to the settings file, LoadConfig puts back.</summary>
     <Fact>
     Public Sub SavedSettingsComeBackAtLoad()
         Setup()
@@ -88,7 +88,7 @@ Public Class NativeTests
         End Try
     End Sub
 
-    ''' <summary>Job 3: "Active window" takes the area of the focused X window, trimmed as the
+    ''' <summary>"Active window" takes the area of the focused X window, trimmed as the
     ''' program does (7 px left and right, 8 at the bottom).</summary>
     <Fact>
     Public Sub ActiveWindowAreaIsTheFocusedWindow()
@@ -115,7 +115,7 @@ Public Class NativeTests
         End Using
     End Sub
 
-    ''' <summary>Job 8: with Active Hotkeys on, Ctrl+S pressed on the display starts a recording
+    ''' <summary>With Active Hotkeys on, Ctrl+S pressed on the display starts a recording
     ''' and Ctrl+E ends it.</summary>
     <Fact>
     Public Sub HotkeysStartAndEndARecording()
@@ -132,7 +132,7 @@ Public Class NativeTests
         End Try
     End Sub
 
-    ''' <summary>Job 11: while recording with click sounds on, a left click counts one and a press
+    ''' <summary>While recording with click sounds on, a left click counts one and a press
     ''' still down after 160 ms counts two (the double-click sound); the count goes back to 0 only
     ''' after its sound is played.</summary>
     <Fact>
@@ -159,7 +159,7 @@ Public Class NativeTests
         End Try
     End Sub
 
-    ''' <summary>Job 10: a custom .cur cursor is the system arrow while recording and the old one
+    ''' <summary>A custom .cur cursor is the system arrow while recording and the old one
     ''' after (the stand-in logs each change of the arrow to SYSTEM_CURSOR_LOG).</summary>
     <Fact>
     Public Sub CustomCursorIsTheArrowWhileRecording()

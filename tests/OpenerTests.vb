@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs that reach outside the program: the update server (stubs/UpdateServer, reached through
+''' Tests that reach outside the program: the update server (stubs/UpdateServer, reached through
 ''' http_proxy) and the desktop's opener (stubs/xdg-open, which logs to XDG_OPEN_LOG). tests/run.sh
 ''' starts the server and puts stubs/ on PATH.
 ''' </summary>
@@ -10,9 +10,9 @@ Public Class OpenerTests
         End Get
     End Property
 
-    ' Job 16: the update file is read from the server, with its values as the stand-in serves them.
+    ' The update file is read from the server, with its values as the stand-in serves them.
     <Fact>
-    Public Sub Job16_CheckUpdateReadsTheUpdateFile()
+    Public Sub CheckUpdateReadsTheUpdateFile()
         Dim update As List(Of String) = BasicSettings.CheckUpdate()
         Assert.NotNull(update)
         Assert.Equal({"1.1.0.0", "12.5 MB", "2024-05-01",
@@ -20,9 +20,9 @@ Public Class OpenerTests
                       "Faster start and smaller videos."}, update)
     End Sub
 
-    ' Job 9: with Open Folder on, ending a recording hands the video folder to the opener.
+    ' With Open Folder on, ending a recording hands the video folder to the opener.
     <Fact>
-    Public Sub Job9_EndingARecordingOpensTheVideoFolder()
+    Public Sub EndingARecordingOpensTheVideoFolder()
         Dim folder = Path.Combine(Path.GetTempPath(), "videos-" & Guid.NewGuid().ToString("N"))
         Dim log = folder & ".xdg-open.log"
         Directory.CreateDirectory(folder)

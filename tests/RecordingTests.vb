@@ -87,7 +87,7 @@ Public Class RecordingTests
         Return sum.Select(Function(s) s / (4 * r * r)).ToArray()
     End Function
 
-    ''' <summary>Job 6: a recording started and stopped with the round button's call.</summary>
+    ''' <summary>A recording started and stopped with the round button's call.</summary>
     <Fact>
     Public Sub RecordingLeavesAPlayableVideoOfTheScreenSize()
         Dim file = Record(Prepare(), 1500)
@@ -118,7 +118,7 @@ Public Class RecordingTests
         Assert.Empty(Directory.GetFiles(dir, "Record_*.mp4"))
     End Sub
 
-    ''' <summary>Job 7: the paused stretch is left out of the video.</summary>
+    ''' <summary>The paused stretch is left out of the video.</summary>
     <Fact>
     Public Sub PausedTimeIsLeftOut()
         Dim file = Record(Prepare(), 1500, 2500, 1500)
@@ -145,7 +145,7 @@ Public Class RecordingTests
         Assert.Equal(Color.Red.ToArgb(), paused)
     End Sub
 
-    ''' <summary>Job 12: the text and the image are seen in the middle at the set opacity.</summary>
+    ''' <summary>The text and the image are seen in the middle at the set opacity.</summary>
     <Fact>
     Public Sub WatermarkIsSeenInTheMiddleAtItsOpacity()
         Dim red = Path.Combine(Path.GetTempPath(), "watermark_red.png")
@@ -188,7 +188,7 @@ Public Class RecordingTests
         Assert.InRange(most, 0.3, 0.65)
     End Sub
 
-    ''' <summary>Job 13: the audio track follows the Audio tab, and there is none with both sources off.</summary>
+    ''' <summary>The audio track follows the Audio tab, and there is none with both sources off.</summary>
     <Fact>
     Public Sub AudioTrackFollowsTheAudioTab()
         Dim mono = Record(Prepare(Sub(m)

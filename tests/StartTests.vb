@@ -1,5 +1,5 @@
 Public Class StartTests
-    ''' <summary>Job 1: a first start writes the settings and files, loads them and shows the custom area.</summary>
+    ''' <summary>A first start writes the settings and files, loads them and shows the custom area.</summary>
     <Fact>
     Public Sub FirstStartWritesAndLoadsSettingsAndShowsCustomArea()
         Ui.Run(Sub()

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs that rest on the themed controls, driven with real pointer and key input from xdotool on
+''' Tests that rest on the themed controls, driven with real pointer and key input from xdotool on
 ''' the test display: the window frame, the area overlay, the drawing sheet and the About window,
 ''' and the controls' own rules (radio groups, switches, text boxes, the track bar).
 ''' </summary>
@@ -51,7 +51,7 @@ Public Class ThemeTests
         Thread.Sleep(300)
     End Sub
 
-    ''' <summary>Job 2: a drag on the title bar moves the main window, kept on the screen; a click
+    ''' <summary>A drag on the title bar moves the main window, kept on the screen; a click
     ''' reaches the minimise button (whose handler minimises; bare Xvfb has no window manager to
     ''' grant that, so WindowState reads back Normal here).</summary>
     <Fact>
@@ -76,7 +76,7 @@ Public Class ThemeTests
         Ui.Run(Sub() Main.WindowState = FormWindowState.Normal)
     End Sub
 
-    ''' <summary>Job 4: a drag on a handle of the overlay resizes the custom area, and not in full
+    ''' <summary>A drag on a handle of the overlay resizes the custom area, and not in full
     ''' screen.</summary>
     <Fact>
     Public Sub HandleDragResizesCustomAreaButNotFullScreen()
@@ -96,7 +96,7 @@ Public Class ThemeTests
         Assert.Equal(area.Left, Ui.Run(Function() BasicFunction.areaRect.Left))
     End Sub
 
-    ''' <summary>Job 14: a drag on the drawing sheet adds a shape of the chosen type; Save hides its
+    ''' <summary>A drag on the drawing sheet adds a shape of the chosen type; Save hides its
     ''' button and brings back the main window.</summary>
     <Fact>
     Public Sub DragOnDrawingSheetAddsChosenShapeAndSaveReturns()
@@ -128,7 +128,7 @@ Public Class ThemeTests
                End Sub)
     End Sub
 
-    ''' <summary>Job 17 (and the sizable About of job 2): About opens the About window, a drag on its
+    ''' <summary>About opens the About window, a drag on its
     ''' corner sizes it, and OK closes it.</summary>
     <Fact>
     Public Sub AboutOpensSizesAndOkCloses()
