@@ -7,7 +7,7 @@ if [ -z "$DISPLAY" ]; then
   Xvfb :98 -screen 0 1280x1024x24 >/dev/null 2>&1 &
   xvfb=$!
   export DISPLAY=:98
-  sleep 1
+  for i in $(seq 100); do xdpyinfo >/dev/null 2>&1 && break; sleep 0.1; done
 fi
 mono stubs/UpdateServer/bin/UpdateServer.exe 8642 stubs/UpdateServer/bin/updates.example.pfx &
 server=$!
