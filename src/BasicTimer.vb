@@ -14,7 +14,7 @@ Class BasicTimer
     ''' The tick handler is the only place the stopwatch starts, stops or resets, so a status change
     ''' takes effect on the next tick, up to 100 ms later.
     ''' </summary>
-    Private Sub StartTmr() Handles Tmr.Tick
+    Private Sub Tmr_Tick() Handles Tmr.Tick
         ' Pause stops the stopwatch but keeps the timer running and the last text shown, so a
         ' later Start continues from the accumulated time.
         If RecordingStatus_ = RecordingStatus.Pause Then

@@ -12,7 +12,7 @@ Class StopButton
     Dim Icolor As Integer = 0
     Dim WithEvents Tmr As New Timer With {.Interval = 300}
     Private RecordingStatus_ As RecordingStatus
-    Private Sub StartTmr() Handles Tmr.Tick
+    Private Sub Tmr_Tick() Handles Tmr.Tick
         ' On a stop the face is repainted red at once.
         If SetRecordingStatus = RecordingStatus.StopRecording Then
             Icolor = 0
